@@ -50,7 +50,7 @@ Public Class WebPage
 #End Region
 
 #Region " Public Properties "
-    Public ReadOnly Property [Std](ByVal strNew As String)
+    Default Public ReadOnly Property [Std](ByVal strNew As String)
         Get
             Return Me
         End Get

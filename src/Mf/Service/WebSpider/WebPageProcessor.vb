@@ -55,7 +55,7 @@ Public Class WebPageProcessor
                     ' there. An exception thrown by the handler is classified like a failed
                     ' request.
                     If HandleContent IsNot Nothing Then
-                        HandleContent(state)
+                        HandleContent.Invoke(state)
                     End If
                 End If
 
