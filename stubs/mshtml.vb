@@ -1,8 +1,6 @@
 ' Stand-in for Internet Explorer's HTML document model (mshtml), which does not exist off Windows.
 ' The document is parsed with HtmlAgilityPack; collections are read from the document as it is
 ' when asked for, since assigning an element's outerHTML changes it.
-Imports System.Collections
-Imports System.Linq
 Imports HtmlAgilityPack
 
 Namespace mshtml
@@ -268,25 +266,29 @@ Public Class HTMLStyle
         m_objElement = objElement
     End Sub
 
+    ''' <summary>
+    ''' The style attribute's declarations by lower-cased name, in their order.
+    ''' </summary>
+    Private Function Declarations() As Specialized.OrderedDictionary
+        Dim colDeclarations As New Specialized.OrderedDictionary
+        For Each strEntry As String In Split(m_objElement.Attribute("style"), ";")
+            Dim intColon As Integer = strEntry.IndexOf(":")
+            If intColon > 0 Then colDeclarations(strEntry.Substring(0, intColon).Trim().ToLower()) = strEntry.Substring(intColon + 1).Trim()
+        Next
+        Return colDeclarations
+    End Function
+
     Private Property Item(ByVal strName As String) As String
         Get
-            For Each strEntry As String In Split(m_objElement.Attribute("style"), ";")
-                Dim intColon As Integer = strEntry.IndexOf(":")
-                If intColon > 0 AndAlso strEntry.Substring(0, intColon).Trim().ToLower() = strName Then
-                    Return strEntry.Substring(intColon + 1).Trim()
-                End If
-            Next
-            Return Nothing
+            Return Declarations()(strName)
         End Get
         Set(ByVal value As String)
+            Dim colDeclarations As Specialized.OrderedDictionary = Declarations()
+            colDeclarations(strName) = value
             Dim colEntries As New List(Of String)
-            For Each strEntry As String In Split(m_objElement.Attribute("style"), ";")
-                Dim intColon As Integer = strEntry.IndexOf(":")
-                If intColon > 0 AndAlso strEntry.Substring(0, intColon).Trim().ToLower() <> strName Then
-                    colEntries.Add(strEntry.Trim())
-                End If
+            For Each objEntry As DictionaryEntry In colDeclarations
+                colEntries.Add(objEntry.Key & ": " & objEntry.Value)
             Next
-            colEntries.Add(strName & ": " & value)
             m_objElement.m_objNode.SetAttributeValue("style", String.Join("; ", colEntries))
         End Set
     End Property

@@ -1,5 +1,3 @@
-Imports System.Linq
-
 ''' <summary>
 ''' Jobs 7 to 9: the preview pane, its page analysis tree and its toolbar.
 ''' </summary>

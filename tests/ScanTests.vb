@@ -1,5 +1,3 @@
-Imports System.Linq
-
 ''' <summary>
 ''' Jobs 2 to 5: scanning a site served by the test.
 ''' </summary>

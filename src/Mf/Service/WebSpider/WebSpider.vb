@@ -1,5 +1,4 @@
 Imports System
-Imports System.Collections
 Imports System.IO
 Imports System.Net
 Imports System.Text.RegularExpressions
