@@ -64,7 +64,6 @@ Public Class WebSpider
         Dim objState As WebPageState = CType(m_colWebPages(oPage.Url), WebPageState)
 
         oPage.LinksProcessed = m_lngLinksProcessed
-        oPage.LinksPending = m_colPending.Count
         PageProcessing_A(New Object() {oPage})
 
         oPage.StartTime = Now
