@@ -141,6 +141,7 @@ Public Class frmSettings
         ' hit Enter) with the "|" pipe symbol - which is what we'll
         ' use to seperate entries
         strExtension = strExtension.Replace(vbCrLf, "|")
+        strExtension = strExtension.Replace(vbLf, "|")
 
         ' Strip out any periods from the string
         strExtension = strExtension.Replace(".", "")
@@ -209,6 +210,7 @@ Public Class frmSettings
         ' hit Enter) with the "|" pipe symbol - which is what we'll
         ' use to seperate entries
         strProtocol = strProtocol.Replace(vbCrLf, "|")
+        strProtocol = strProtocol.Replace(vbLf, "|")
 
         ' Strip out any periods from the string
         strProtocol = strProtocol.Replace(".", "")
@@ -275,6 +277,7 @@ Public Class frmSettings
         ' hit Enter) with the "|" pipe symbol - which is what we'll
         ' use to seperate entries
         strSiteURL = strSiteURL.Replace(vbCrLf, "|")
+        strSiteURL = strSiteURL.Replace(vbLf, "|")
 
         ' Strip out any spaces from the string
         strSiteURL = strSiteURL.Replace(" ", "")

@@ -34,13 +34,14 @@ Public Class SettingsTests
         Using frm As New frmSettings
             frm.Show()
             Assert.Equal("html", frm.txtSpiderExtensions.Lines(0))
-            frm.txtSpiderExtensions.Text = " .HTM " & vbCrLf & "asp" & vbCrLf & vbCrLf & "x"
+            ' Lines typed under Mono end in a bare line feed.
+            frm.txtSpiderExtensions.Text = " .HTM " & vbCrLf & "asp" & vbCrLf & vbCrLf & "x" & vbCrLf & "  TXT  " & vbLf & "q"
             frm.txtSpiderProtocols.Text = "HTTP"
             frm.txtColorLink.Text = "#ff0000"
             frm.lstGeneralSettings.SetItemChecked(0, False)
             frm.cmdOK.PerformClick()
         End Using
-        Assert.Equal({"htm", "asp"}, g_objSettings.m_strValidPageExtensions)
+        Assert.Equal({"htm", "asp", "txt"}, g_objSettings.m_strValidPageExtensions)
         Assert.Equal({"http"}, g_objSettings.m_strValidPageProtocols)
         Assert.Equal("#FF0000", g_objSettings.m_strColorLinkHighlight)
         Assert.False(g_objSettings.m_blnAutoSaveResults)
@@ -50,7 +51,7 @@ Public Class SettingsTests
             frm.txtSpiderExtensions.Text = "pl"
             frm.cmdCancel.PerformClick()
         End Using
-        Assert.Equal({"htm", "asp"}, g_objSettings.m_strValidPageExtensions)
+        Assert.Equal({"htm", "asp", "txt"}, g_objSettings.m_strValidPageExtensions)
     End Sub
 
     <Fact>
