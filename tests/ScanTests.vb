@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2 to 5: scanning a site served by the test.
+''' Jobs 2 to 5 and 10: scanning a site served by the test.
 ''' </summary>
 Public Class ScanTests
 
@@ -84,6 +84,22 @@ Public Class ScanTests
             Assert.Equal("Start Scan", frm.cmdCheckLinks.Text)
             Assert.InRange(frm.lsvLinks.Items.Count, intRows, intRows + 1)
             Assert.True(frm.lsvLinks.Items.Count < 5)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job10_NewScanFromTheTargetPageOfAResult()
+        Using objSite As New TestSite, frm As frmMain = OpenMain()
+            g_objSettings.m_blnAutoSaveResults = False
+            frm.SpiderURL(objSite.Root & "index.html", "http://127.0.0.1", 100)
+            frm.lsvLinks.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = objSite.Root & "page2.html").Selected = True
+
+            AnswerNextBox(DialogResult.OK)
+            frm.mnuLinkActionBranchTarget.PerformClick()
+            PumpUntil(Function() frm.cmdCheckLinks.Text = "Start Scan")
+
+            Assert.Equal(objSite.Root & "page2.html", frm.cmbURI.Text)
+            Assert.Equal("Unknown Source | " & objSite.Root & "page2.html | OK", Rows(frm)(0))
         End Using
     End Sub
 End Class

@@ -106,6 +106,25 @@ Friend Module FormHelper
     End Sub
 
     ''' <summary>
+    ''' Answers the next modal box opened on this thread with objAnswer, from a timer that ticks
+    ''' inside the box's own message loop.
+    ''' </summary>
+    Friend Sub AnswerNextBox(ByVal objAnswer As DialogResult)
+        Dim tmrAnswer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tmrAnswer.Tick,
+            Sub()
+                For Each frmBox As Form In Application.OpenForms
+                    If frmBox.Modal Then
+                        tmrAnswer.Dispose()
+                        frmBox.DialogResult = objAnswer
+                        Exit For
+                    End If
+                Next
+            End Sub
+        tmrAnswer.Start()
+    End Sub
+
+    ''' <summary>
     ''' Each list row as "source | target | status".
     ''' </summary>
     Friend Function Rows(ByVal frm As frmMain) As List(Of String)
