@@ -531,7 +531,7 @@ Partial Class frmMain
         'mnuFileExit
         '
         Me.mnuFileExit.Index = 5
-        Me.mnuFileExit.Shortcut = System.Windows.Forms.Shortcut.CtrlX
+        Me.mnuFileExit.Shortcut = System.Windows.Forms.Shortcut.CtrlQ
         Me.mnuFileExit.Text = "E&xit"
         '
         'MenuItem7

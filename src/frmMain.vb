@@ -342,12 +342,14 @@ Public Class frmMain
         m_strBaseURI = uriStart.Scheme & Uri.SchemeDelimiter & uriStart.Host
 
         'Start IE Win XP control navigation
+        ' The browser control and status panels belong to the UI thread, so they are set there.
+        Me.Invoke(New MethodInvoker(Sub()
+                                        webBrowser.Navigate(g_objSettings.m_strStartURI)
 
-        webBrowser.Navigate(g_objSettings.m_strStartURI)
-
-        m_dteStartTime = Now()
-        Me.stbPanelStarted.Text = Format(m_dteStartTime, "dd MMM yyyy HH:mm:ss")
-        Me.stbPanelElapsed.Text = "00:00:00"
+                                        m_dteStartTime = Now()
+                                        Me.stbPanelStarted.Text = Format(m_dteStartTime, "dd MMM yyyy HH:mm:ss")
+                                        Me.stbPanelElapsed.Text = "00:00:00"
+                                    End Sub))
 
         SpiderURL(g_objSettings.m_strStartURI, m_strBaseURI, g_objSettings.m_lngMaxURLs)
 
@@ -364,9 +366,10 @@ Public Class frmMain
             clsErrorHandler.ReportHandledError(1025)
         End Try
 
-        ' Clean up listener.
-        StopSpiderThread()
-        StopSpiderThread()
+        ' Clean up listener. Posted to the UI thread, which owns m_objThread and the controls, so
+        ' this thread is not aborted by itself and both calls run.
+        Me.BeginInvoke(New MethodInvoker(AddressOf StopSpiderThread))
+        Me.BeginInvoke(New MethodInvoker(AddressOf StopSpiderThread))
     End Sub
 
     Public Function StopSpiderThread() As Boolean
@@ -424,6 +427,7 @@ Public Class frmMain
             intIndex += 1
 
             sNewMessage(intIndex) = "Uri        : " & objPageState.Uri.AbsoluteUri
+            intIndex += 1
             sNewMessage(intIndex) = "Description: " & objPageState.StatusDescription
         Next
     End Sub
@@ -1393,87 +1397,91 @@ Public Class frmMain
         ' With no resolver, DTDs and external entity references in the file are not fetched.
         objXtReader.XmlResolver = Nothing
 
-        While objXtReader.Read()
-            If objXtReader.NodeType = XmlNodeType.Element Then
-                ' Tag names are compared in upper case, so element names match regardless of case.
-                strTagName = UCase(objXtReader.Name)
+        Try
+            While objXtReader.Read()
+                If objXtReader.NodeType = XmlNodeType.Element Then
+                    ' Tag names are compared in upper case, so element names match regardless of case.
+                    strTagName = UCase(objXtReader.Name)
 
-                ' Container elements and self-closing elements are skipped. For any other element,
-                ' the reader moves one node further and takes that node's Value, which is normally
-                ' the element text.
-                If objXtReader.IsEmptyElement = False And _
-                    UCase(objXtReader.Name) <> UCase("Results") And _
-                    UCase(objXtReader.Name) <> UCase("Result") Then
-                    objXtReader.Read()
+                    ' Container elements and self-closing elements are skipped. For any other element,
+                    ' the reader moves one node further and takes that node's Value, which is normally
+                    ' the element text.
+                    If objXtReader.IsEmptyElement = False And _
+                        UCase(objXtReader.Name) <> UCase("Results") And _
+                        UCase(objXtReader.Name) <> UCase("Result") Then
+                        objXtReader.Read()
 
-                    If strTagName = UCase("StartURI") Then
-                        g_objSettings.m_strStartURI = objXtReader.Value
-                        cmbURI.Text = g_objSettings.m_strStartURI
+                        If strTagName = UCase("StartURI") Then
+                            g_objSettings.m_strStartURI = objXtReader.Value
+                            cmbURI.Text = g_objSettings.m_strStartURI
+                        End If
+
+                        If strTagName = UCase("BaseURI") Then
+                            m_strBaseURI = objXtReader.Value
+                        End If
+
+                        If strTagName = UCase("SourceURL") Then
+                            strSourceURL = objXtReader.Value
+                        End If
+                        If strTagName = UCase("TargetURL") Then
+                            strTargetURL = objXtReader.Value
+                        End If
+                        If strTagName = UCase("ResponseTime") Then
+                            strResponseTime = objXtReader.Value
+                        End If
+                        If strTagName = UCase("ResponseCode") Then
+                            strResponseCode = objXtReader.Value
+                        End If
+                        If strTagName = UCase("ResponseText") Then
+                            strResponseText = objXtReader.Value
+                        End If
+
+                        ' A row is added only when ResponseText is read, so the other four fields must
+                        ' come before it within each Result. An empty <ResponseText/> is skipped
+                        ' above, so no row is added and that record's fields carry into the next one.
+                        If strTagName = UCase("ResponseText") Then
+                            'This is last value to run of this result record
+                            'Now add to listbox
+
+                            Select Case UCase(strResponseCode)
+                                ' Only "OK", compared case-insensitively, counts as working. Any other
+                                ' text, including an empty code, marks the link broken and uses image
+                                ' 1.
+                                Case "OK"
+                                    intLinkStatus = 0
+                                Case Else
+                                    intLinkStatus = 1
+                                    ' Collection keys must be unique and are compared
+                                    ' case-insensitively, so repeated targets are added once.
+                                    If Not m_colBrokenLinks.Contains(strTargetURL) Then
+                                        m_colBrokenLinks.Add(strTargetURL, strTargetURL, Nothing, Nothing)
+                                    End If
+                            End Select
+
+                            objCurrentItem = lsvLinks.Items.Add(strSourceURL, intLinkStatus)
+
+                            objCurrentItem.SubItems.Add(strTargetURL)
+                            objCurrentItem.SubItems.Add(strResponseTime)
+                            objCurrentItem.SubItems.Add(strResponseCode)
+                            objCurrentItem.SubItems.Add(strResponseText)
+
+                            ' Reset after each row so a field missing from the next record comes out
+                            ' empty rather than repeated.
+                            strSourceURL = ""
+                            strTargetURL = ""
+                            strResponseTime = ""
+                            strResponseCode = ""
+                            strResponseText = ""
+                        End If
+
                     End If
-
-                    If strTagName = UCase("BaseURI") Then
-                        m_strBaseURI = objXtReader.Value
-                    End If
-
-                    If strTagName = UCase("SourceURL") Then
-                        strSourceURL = objXtReader.Value
-                    End If
-                    If strTagName = UCase("TargetURL") Then
-                        strTargetURL = objXtReader.Value
-                    End If
-                    If strTagName = UCase("ResponseTime") Then
-                        strResponseTime = objXtReader.Value
-                    End If
-                    If strTagName = UCase("ResponseCode") Then
-                        strResponseCode = objXtReader.Value
-                    End If
-                    If strTagName = UCase("ResponseText") Then
-                        strResponseText = objXtReader.Value
-                    End If
-
-                    ' A row is added only when ResponseText is read, so the other four fields must
-                    ' come before it within each Result. An empty <ResponseText/> is skipped
-                    ' above, so no row is added and that record's fields carry into the next one.
-                    If strTagName = UCase("ResponseText") Then
-                        'This is last value to run of this result record
-                        'Now add to listbox
-
-                        Select Case UCase(strResponseCode)
-                            ' Only "OK", compared case-insensitively, counts as working. Any other
-                            ' text, including an empty code, marks the link broken and uses image
-                            ' 1.
-                            Case "OK"
-                                intLinkStatus = 0
-                            Case Else
-                                intLinkStatus = 1
-                                ' Collection keys must be unique and are compared
-                                ' case-insensitively, so repeated targets are added once.
-                                If Not m_colBrokenLinks.Contains(strTargetURL) Then
-                                    m_colBrokenLinks.Add(strTargetURL, strTargetURL, Nothing, Nothing)
-                                End If
-                        End Select
-
-                        objCurrentItem = lsvLinks.Items.Add(strSourceURL, intLinkStatus)
-
-                        objCurrentItem.SubItems.Add(strTargetURL)
-                        objCurrentItem.SubItems.Add(strResponseTime)
-                        objCurrentItem.SubItems.Add(strResponseCode)
-                        objCurrentItem.SubItems.Add(strResponseText)
-
-                        ' Reset after each row so a field missing from the next record comes out
-                        ' empty rather than repeated.
-                        strSourceURL = ""
-                        strTargetURL = ""
-                        strResponseTime = ""
-                        strResponseCode = ""
-                        strResponseText = ""
-                    End If
-
                 End If
-            End If
-        End While
-        ' Malformed XML throws out of Read to the caller, and rows already added stay in the list.
-        objXtReader.Close()
+            End While
+        Finally
+            ' Malformed XML throws out of Read to the caller, and rows already added stay in the list.
+            ' The file is closed on that path too.
+            objXtReader.Close()
+        End Try
 
     End Function
 

@@ -157,6 +157,8 @@ Public Class frmSettings
             If aryExtensions.Length <= 0 Then
                 ReDim g_objSettings.m_strValidPageExtensions(0)
             Else
+                ' Starts empty, so a list whose entries are all dropped replaces the old one.
+                ReDim g_objSettings.m_strValidPageExtensions(0)
                 For Each strExtension In aryExtensions
                     ' Trim any spare spaces from the extension
                     strExtension = Trim(strExtension)
@@ -224,6 +226,8 @@ Public Class frmSettings
             If aryProtocols.Length <= 0 Then
                 ReDim g_objSettings.m_strValidPageProtocols(0)
             Else
+                ' Starts empty, so a list whose entries are all dropped replaces the old one.
+                ReDim g_objSettings.m_strValidPageProtocols(0)
                 For Each strProtocol In aryProtocols
                     ' Trim any spare spaces from the protocol
                     strProtocol = Trim(strProtocol)
@@ -291,6 +295,8 @@ Public Class frmSettings
             If aryUrlEntries.Length <= 0 Then
                 ReDim g_objSettings.m_strSiteURLs(0)
             Else
+                ' Starts empty, so a list whose entries are all dropped replaces the old one.
+                ReDim g_objSettings.m_strSiteURLs(0)
                 For Each strSiteURL In aryUrlEntries
                     ' Trim any spare spaces from the URL
                     strSiteURL = Trim(strSiteURL)
@@ -407,9 +413,10 @@ Public Class frmSettings
 
     ''' <summary>
     ''' Items 2 and 3 (pause on network error and retry after 10 seconds) are exclusive: checking
-    ''' one clears the other, so at most one reaches g_objSettings.
+    ''' one clears the other, so at most one reaches g_objSettings. The space key toggles the
+    ''' selected item without a selection change, so key releases run this too.
     ''' </summary>
-    Private Sub lstGeneralSettings_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstGeneralSettings.SelectedIndexChanged
+    Private Sub lstGeneralSettings_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstGeneralSettings.SelectedIndexChanged, lstGeneralSettings.KeyUp
 
         Select Case lstGeneralSettings.SelectedIndex
             Case 2

@@ -95,7 +95,9 @@ Module mdlEvents
                     oImageIndex = 0
                 Case Else
                     oImageIndex = 1
-                    m_colBrokenLinks.Add(oPage.Url, oPage.Url)
+                    ' Keys are compared case-insensitively, so an address differing only in case
+                    ' may already be there.
+                    If Not m_colBrokenLinks.Contains(oPage.Url) Then m_colBrokenLinks.Add(oPage.Url, oPage.Url)
                     ' Image 1 marks the page that holds the broken link, not the link node itself.
                     SetTreeviewIconByText(ws.trvPageAnalysis.Nodes, oPage.Url, 1)
                     If mdlGlobal.g_objSettings.m_blnBeepOnBrokenLink Then

@@ -21,6 +21,12 @@ Public Class MainWindowTests
             Assert.Equal(100D, frm.spnMaxURLs.Value)
             Assert.Contains("days remaining", frm.Text)
             Assert.True(frm.cmdCheckLinks.Enabled)
+
+            ' Ctrl+X in the address box is left to the text (Cut), not taken by a menu item.
+            Dim objKey As Message = Message.Create(frm.cmbURI.Handle, &H100, New IntPtr(Keys.X), IntPtr.Zero)
+            Dim objCmdKey As MethodInfo = GetType(Control).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Assert.False(objCmdKey.Invoke(frm.cmbURI, {objKey, Keys.Control Or Keys.X}))
+            Assert.True(frm.Visible)
         End Using
     End Sub
 

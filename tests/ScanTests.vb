@@ -1,3 +1,7 @@
+Imports System.Net
+Imports System.Reflection
+Imports SiteScan.Mf.Service.WebSpider
+
 ''' <summary>
 ''' Jobs 2 to 5 and 10: scanning a site served by the test.
 ''' </summary>
@@ -5,38 +9,59 @@ Public Class ScanTests
 
     <Fact>
     Public Sub Job2_StartScanButtonCrawlsTheSite()
-        Using objSite As New TestSite, frm As frmMain = OpenMain()
-            frm.cmbURI.Text = "127.0.0.1:" & objSite.Port & "/index.html"
-            frm.cmdCheckLinks.PerformClick()
-            Assert.Equal("STOP Scan", frm.cmdCheckLinks.Text)
-            PumpUntil(Function() frm.cmdCheckLinks.Text = "Start Scan")
+        ' The scan thread must leave the window's controls to the UI thread.
+        Control.CheckForIllegalCrossThreadCalls = True
+        Try
+            Using objSite As New TestSite, frm As frmMain = OpenMain()
+                frm.cmbURI.Text = "127.0.0.1:" & objSite.Port & "/index.html"
+                frm.cmdCheckLinks.PerformClick()
+                Assert.Equal("STOP Scan", frm.cmdCheckLinks.Text)
+                PumpUntil(Function() frm.cmdCheckLinks.Text = "Start Scan")
 
-            Assert.Equal(objSite.Root & "index.html", frm.cmbURI.Text)
-            Assert.Contains("Unknown Source | " & objSite.Root & "index.html | OK", Rows(frm))
-            Assert.Contains(objSite.Root & "index.html | " & objSite.Root & "missing.html | 404", Rows(frm))
-            Assert.Equal(1, frm.lsvLinks.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(3).Text = "404").ImageIndex)
-            Assert.Equal("Finished Processing", frm.stbPanelOperation.Text)
-            Assert.Equal("Errors: 1", frm.stbPanelBroken.Text)
-            Assert.Equal("Link 5 of 5 (100)", frm.stbPanelProgress.Text)
-            Assert.Equal(4, frm.prbProgress.Value)
-        End Using
+                Assert.Equal(objSite.Root & "index.html", frm.cmbURI.Text)
+                Assert.Contains("Unknown Source | " & objSite.Root & "index.html | OK", Rows(frm))
+                Assert.Contains(objSite.Root & "index.html | " & objSite.Root & "missing.html | 404", Rows(frm))
+                Assert.Equal(1, frm.lsvLinks.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(3).Text = "404").ImageIndex)
+                Assert.Equal("Finished Processing", frm.stbPanelOperation.Text)
+                Assert.Equal("Errors: 1", frm.stbPanelBroken.Text)
+                Assert.Equal("Link 5 of 5 (100)", frm.stbPanelProgress.Text)
+                Assert.Equal(4, frm.prbProgress.Value)
+            End Using
+        Finally
+            Control.CheckForIllegalCrossThreadCalls = False
+        End Try
+
+        ' The framework's own message for a request past its timeout.
+        Dim objState As New WebPageState(New Uri("http://127.0.0.1/"))
+        Dim objHandle As MethodInfo = GetType(WebPageProcessor).GetMethod("HandleException", BindingFlags.NonPublic Or BindingFlags.Instance)
+        objHandle.Invoke(New WebPageProcessor, {New WebException("The operation has timed out", WebExceptionStatus.Timeout), objState})
+        Assert.Equal("ERR_TIMEOUT", objState.StatusCode)
     End Sub
 
     <Fact>
     Public Sub Job3_ScanRules()
         Using objSite As New TestSite, frm As frmMain = OpenMain()
+            ' A second page links to an address that differs from a broken one only in case.
+            objSite.Pages("/page2.html") = "<html><body><a href=""/index.html"">Home</a><a href=""Missing.html"">Gone</a></body></html>"
             frm.SpiderURL(objSite.Root & "index.html", "http://127.0.0.1", 100)
 
             Dim colRows As List(Of String) = Rows(frm)
             Assert.Contains(objSite.Root & "index.html | " & objSite.Root & "page2.html | OK", colRows)
             Assert.Contains(objSite.Root & "index.html | http://localhost:" & objSite.Port & "/outside.html | OK", colRows)
+            Assert.Contains(objSite.Root & "page2.html | " & objSite.Root & "Missing.html | 404", colRows)
             ' Each address once: the loop back from page2 and the #top link add no row.
-            Assert.Equal(5, colRows.Count)
+            Assert.Equal(6, colRows.Count)
             Assert.True(m_colBrokenLinks.Contains(objSite.Root & "missing.html"))
             Assert.DoesNotContain(colRows, Function(r) r.Contains("mailto:"))
             ' data.txt has an unlisted extension and outside.html is another site: neither is read.
             Assert.False(objSite.Requested("127.0.0.1/never.html"))
             Assert.False(objSite.Requested("localhost/never2.html"))
+
+            ' File Types saved empty come back as Nothing: the start page is fetched but not read.
+            g_objSettings.m_strValidPageExtensions = Nothing
+            frm.lsvLinks.Items.Clear()
+            frm.SpiderURL(objSite.Root & "index.html", "http://127.0.0.1", 100)
+            Assert.Equal({"Unknown Source | " & objSite.Root & "index.html | OK"}, Rows(frm))
         End Using
     End Sub
 

@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 ''' <summary>
 ''' Jobs 12 and 13: preferences, sitescan.xml and the licence check.
 ''' </summary>
@@ -39,12 +41,20 @@ Public Class SettingsTests
             frm.txtSpiderProtocols.Text = "HTTP"
             frm.txtColorLink.Text = "#ff0000"
             frm.lstGeneralSettings.SetItemChecked(0, False)
+            ' Space checks the selected Pause item, which clears Retry.
+            frm.lstGeneralSettings.SelectedIndex = 2
+            Dim objWndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+            For Each intMsg As Integer In {&H100, &H102, &H101}
+                objWndProc.Invoke(frm.lstGeneralSettings, {Message.Create(frm.lstGeneralSettings.Handle, intMsg, New IntPtr(Keys.Space), IntPtr.Zero)})
+            Next
             frm.cmdOK.PerformClick()
         End Using
         Assert.Equal({"htm", "asp", "txt"}, g_objSettings.m_strValidPageExtensions)
         Assert.Equal({"http"}, g_objSettings.m_strValidPageProtocols)
         Assert.Equal("#FF0000", g_objSettings.m_strColorLinkHighlight)
         Assert.False(g_objSettings.m_blnAutoSaveResults)
+        Assert.True(g_objSettings.m_blnPauseScanOnNetworkError)
+        Assert.False(g_objSettings.m_blnRetryScanOnNetworkError)
 
         Using frm As New frmSettings
             frm.Show()

@@ -271,7 +271,7 @@ Public Class WebPageProcessor
             state.StatusCode = "ERR_NOFILE"
             state.StatusDescription = "Unable to follow link. The file could not be found"
 
-        ElseIf ex.ToString.IndexOf("timeout") <> -1 Then
+        ElseIf ex.ToString.IndexOf("timeout") <> -1 Or ex.ToString.IndexOf("timed out") <> -1 Then
             state.StatusCode = "ERR_TIMEOUT"
             state.StatusDescription = "Connection Timed Out"
 

@@ -83,20 +83,21 @@ Public Class WebSpider
 
     ''' <summary>
     ''' The processor's content handler: queues every new href of a readable page whose
-    ''' protocol is listed, made absolute and without its #fragment.
+    ''' protocol is listed, made absolute and without its #fragment. A list saved empty is read
+    ''' back as Nothing and lists nothing.
     ''' </summary>
     Private Sub ReadLinks(ByVal state As WebPageState)
         If Not state.Uri.AbsoluteUri.StartsWith(m_strBaseURI, StringComparison.OrdinalIgnoreCase) Then Exit Sub
 
         Dim strExt As String = Path.GetExtension(state.Uri.AbsolutePath).TrimStart("."c).ToLower
-        If strExt <> "" And Array.IndexOf(g_objSettings.m_strValidPageExtensions, strExt) = -1 Then Exit Sub
+        If strExt <> "" And Array.IndexOf(If(g_objSettings.m_strValidPageExtensions, New String() {}), strExt) = -1 Then Exit Sub
 
         Dim objMatch As Match
         For Each objMatch In Regex.Matches(state.Content, "href\s*=\s*(?:""([^""]*)""|'([^']*)'|([^\s>]+))", RegexOptions.IgnoreCase)
             Dim strHref As String = WebUtility.HtmlDecode(objMatch.Groups(1).Value & objMatch.Groups(2).Value & objMatch.Groups(3).Value).Trim
             Dim objLink As Uri = Nothing
             If Uri.TryCreate(state.Uri, strHref, objLink) Then
-                If Array.IndexOf(g_objSettings.m_strValidPageProtocols, objLink.Scheme.ToLower) <> -1 Then
+                If Array.IndexOf(If(g_objSettings.m_strValidPageProtocols, New String() {}), objLink.Scheme.ToLower) <> -1 Then
                     objLink = New Uri(objLink.GetLeftPart(UriPartial.Query))
                     If Not m_colWebPages.ContainsKey(objLink.AbsoluteUri) Then AddWebPage(objLink, state.Uri)
                 End If
