@@ -72,7 +72,7 @@ Public Class frmMain
             LoadURIDropdown()
             Me.cmbURI.Focus()
         Catch exUnhandledRuntimeError As System.Exception
-            clsErrorHandler.ReportHandledError(1024)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_SettingsApplyFailed)
         End Try
 
         m_blnFormLoading = False
@@ -273,7 +273,7 @@ Public Class frmMain
         Catch exUnhandledRuntimeError As System.Exception
             'This exception is raised if the Uri object creation fails. For example, if the Uri
             ' doesn't specify a scheme name or if the scheme is not recognized as a registered scheme.
-            clsErrorHandler.ReportHandledError(1041)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_InvalidURIFromUser)
             Me.cmbURI.Focus()
             blnIsValidURI = False
             ' Exit Function returns the default False; blnIsValidURI is not the return value.
@@ -363,7 +363,7 @@ Public Class frmMain
                 SaveSpiderResults(strOutputFolder & strOutputPath)
             End If
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1025)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_ResultsAutoSaveFailed)
         End Try
 
         ' Clean up listener. Posted to the UI thread, which owns m_objThread and the controls, so
@@ -519,7 +519,7 @@ Public Class frmMain
                 End If
             End If
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1031)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_SpiderBranchFailed)
         End Try
     End Sub
 
@@ -540,7 +540,7 @@ Public Class frmMain
                 End If
             End If
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1031)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_SpiderBranchFailed)
         End Try
     End Sub
 
@@ -551,7 +551,7 @@ Public Class frmMain
                 webBrowser.Navigate(lsvLinks.SelectedItems.Item(0).SubItems.Item(0).Text)
             End If
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1050)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_AnalyseURLFailed)
         End Try
     End Sub
 
@@ -562,7 +562,7 @@ Public Class frmMain
                 webBrowser.Navigate(lsvLinks.SelectedItems.Item(0).SubItems.Item(1).Text)
             End If
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1050)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_AnalyseURLFailed)
         End Try
     End Sub
 
@@ -1070,7 +1070,7 @@ Public Class frmMain
                     objStreamWriter = New StreamWriter(strOutputFile)
                     objStreamWriter.Write(Me.txtBrowserSource.Text)
                 Catch exException As System.Exception
-                    clsErrorHandler.ReportHandledError(1005)
+                    clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_WriteToDiskFailed)
                 Finally
                     If Not objStreamWriter Is Nothing Then objStreamWriter.Close()
                 End Try
@@ -1190,7 +1190,7 @@ Public Class frmMain
             m_Writer.Flush()
 
         Catch exException As System.Exception
-            clsErrorHandler.ReportHandledError(1023)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_ResultsXMLSaveFailed)
         End Try
 
         Try
@@ -1326,7 +1326,7 @@ Public Class frmMain
                 End If
             End With
         Catch exFileProblem As System.Exception
-            clsErrorHandler.ReportHandledError(1023)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_ResultsXMLSaveFailed)
         End Try
 
     End Sub
@@ -1375,7 +1375,7 @@ Public Class frmMain
                 End If
             End With
         Catch exUnhandledRuntimeError As System.Exception
-            clsErrorHandler.ReportHandledError(1022)
+            clsErrorHandler.ReportHandledError(clsErrorHandler.mc_ERR_ResultsXMLLoadFailed)
         End Try
     End Sub
 
