@@ -125,9 +125,8 @@ Module mdlEvents
             ws = Nothing
 
             If oPage.PageStatusCode = "ERR_NETWORK" And mdlGlobal.g_objSettings.m_blnPauseScanOnNetworkError And Not mdlGlobal.g_blnStopScan Then
-                ' 53 is Retry/Cancel buttons plus the exclamation icon; Retry just lets the scan
-                ' continue.
-                lngReturn = MsgBox("Your connection to the Internet was lost." & vbCrLf & vbCrLf & "SiteScan has paused to prevent multiple erroneous errors being reports." & vbCrLf & "Please check your Internet connection is available and click retry to resume the scan." & vbCrLf & vbCrLf & "Click Cancel if you wish to abort the scan.", 53, "Scan Paused - Internet Access Lost")
+                ' Retry just lets the scan continue.
+                lngReturn = MsgBox("Your connection to the Internet was lost." & vbCrLf & vbCrLf & "SiteScan has paused to prevent multiple erroneous errors being reports." & vbCrLf & "Please check your Internet connection is available and click retry to resume the scan." & vbCrLf & vbCrLf & "Click Cancel if you wish to abort the scan.", MsgBoxStyle.RetryCancel + MsgBoxStyle.Exclamation, "Scan Paused - Internet Access Lost")
                 If lngReturn = MsgBoxResult.Cancel Then
                     m_GUI.StopSpiderThread()
                 End If
