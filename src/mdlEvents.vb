@@ -84,10 +84,8 @@ Module mdlEvents
 
             Dim lngReturn As Long
             Dim itmNew As ListViewItem
-            Dim ws As frmMain
             Dim oImageIndex As Integer
             Dim oPage As WebPage = CType(objPageState(0), WebPage)
-            ws = m_GUI
 
             'Setup the appropriate image index based on the status code
             Select Case oPage.PageStatusCode
@@ -99,13 +97,13 @@ Module mdlEvents
                     ' may already be there.
                     If Not m_colBrokenLinks.Contains(oPage.Url) Then m_colBrokenLinks.Add(oPage.Url, oPage.Url)
                     ' Image 1 marks the page that holds the broken link, not the link node itself.
-                    SetTreeviewIconByText(ws.trvPageAnalysis.Nodes, oPage.Url, 1)
+                    SetTreeviewIconByText(m_GUI.trvPageAnalysis.Nodes, oPage.Url, 1)
                     If mdlGlobal.g_objSettings.m_blnBeepOnBrokenLink Then
                         Beep()
                     End If
             End Select
 
-            itmNew = ws.lsvLinks.Items.Add(NothingToDash(oPage.BaseUrl), oImageIndex)
+            itmNew = m_GUI.lsvLinks.Items.Add(NothingToDash(oPage.BaseUrl), oImageIndex)
             itmNew.SubItems.Add(NothingToDash(oPage.Url))
             itmNew.SubItems.Add(NothingToDash(Format(oPage.ElapsedTime.totalseconds, "#,#0.0")))
             itmNew.SubItems.Add(NothingToDash(oPage.PageStatusCode))
@@ -113,16 +111,15 @@ Module mdlEvents
             ' Counts the current page as one more, e.g. 10 processed and 5 pending give a maximum
             ' of 16; past MaxLinks the bar is capped there.
             If oPage.LinksPending <= oPage.MaxLinks Then
-                ws.prbProgress.Maximum = CInt(oPage.LinksProcessed + oPage.LinksPending + 1)
+                m_GUI.prbProgress.Maximum = CInt(oPage.LinksProcessed + oPage.LinksPending + 1)
             Else
-                ws.prbProgress.Maximum = CInt(oPage.MaxLinks)
+                m_GUI.prbProgress.Maximum = CInt(oPage.MaxLinks)
             End If
-            ws.prbProgress.Value = CInt(oPage.LinksProcessed)
+            m_GUI.prbProgress.Value = CInt(oPage.LinksProcessed)
 
-            ws.stbPanelBroken.Text = "Errors: " & oPage.LinksBroken
+            m_GUI.stbPanelBroken.Text = "Errors: " & oPage.LinksBroken
             ' With the same numbers this reads "Link 11 of 16" followed by MaxLinks in brackets.
-            ws.stbPanelProgress.Text = "Link " & oPage.LinksProcessed + 1 & " of " & oPage.LinksProcessed + oPage.LinksPending + 1 & " (" & oPage.MaxLinks & ")"
-            ws = Nothing
+            m_GUI.stbPanelProgress.Text = "Link " & oPage.LinksProcessed + 1 & " of " & oPage.LinksProcessed + oPage.LinksPending + 1 & " (" & oPage.MaxLinks & ")"
 
             If oPage.PageStatusCode = "ERR_NETWORK" And mdlGlobal.g_objSettings.m_blnPauseScanOnNetworkError And Not mdlGlobal.g_blnStopScan Then
                 ' Retry just lets the scan continue.
