@@ -206,7 +206,7 @@ ErrTrap:
 
             m_strLicenseKey = ""
 
-            m_lngMaxURLs = CLng("100")
+            m_lngMaxURLs = 100
 
             m_strStartURI = "http://"
 

@@ -269,7 +269,7 @@ Public Class frmMain
         'Catch invalid/incomplete URL's 
         Try
             ' The Uri constructor throws UriFormatException for text it cannot parse.
-            Dim objURI As New Uri(CStr(g_objSettings.m_strStartURI))
+            Dim objURI As New Uri(g_objSettings.m_strStartURI)
         Catch exUnhandledRuntimeError As System.Exception
             'This exception is raised if the Uri object creation fails. For example, if the Uri
             ' doesn't specify a scheme name or if the scheme is not recognized as a registered scheme.
