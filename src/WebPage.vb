@@ -50,7 +50,11 @@ Public Class WebPage
 #End Region
 
 #Region " Public Properties "
-    Default Public ReadOnly Property [Std](ByVal strNew As String)
+    ''' <summary>
+    ''' Returns the page itself, so mdlEvents reads the page that Control.Invoke hands on as
+    ''' objPageState(0).
+    ''' </summary>
+    Default Public ReadOnly Property Item(ByVal strIndex As String)
         Get
             Return Me
         End Get
