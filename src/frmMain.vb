@@ -402,7 +402,7 @@ Public Class frmMain
     Public Sub SpiderURL(ByVal strURI As String, ByVal strBaseURI As String, ByVal lngMaxURLs As Long)
         ' Collects URL information from the web site
         Dim arlBrokenPages As ArrayList = New ArrayList()
-        Dim lngURLsProcessed As Integer = 0
+        Dim lngURLsUnprocessed As Integer = 0
         Dim intIndex As Integer = 0
         ' Process each web page.
         Dim searchSpider As WebSpider = New WebSpider(strURI, strBaseURI, lngMaxURLs)
@@ -415,7 +415,7 @@ Public Class frmMain
             ' Pages whose processing never started are counted apart and are not treated as
             ' broken.
             If objPageState.ProcessStarted = False Then
-                lngURLsProcessed += 1
+                lngURLsUnprocessed += 1
             ElseIf objPageState.ProcessSuccessfull = False Then
                 arlBrokenPages.Add(objPageState)
             End If
@@ -886,7 +886,7 @@ Public Class frmMain
                 ' Collection.Item throws when the key is absent, which selects the normal image in
                 ' the Catch. Keys are the TargetURL text and are compared case-insensitively with
                 ' the href that MSHTML reports.
-                Dim intStatus As String = CStr(m_colBrokenLinks.Item(CObj(objElement).href))
+                Dim strBrokenLink As String = CStr(m_colBrokenLinks.Item(CObj(objElement).href))
                 ndeLinkNode.ImageIndex = 1
                 ndeLinkNode.SelectedImageIndex = 1
             Catch exException As System.Exception
